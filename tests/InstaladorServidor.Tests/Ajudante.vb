@@ -1,0 +1,64 @@
+Imports System.Collections.Concurrent
+Imports System.Reflection
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+' Helpers of the tests: answers the program's message boxes and waits while pumping the window messages.
+Public Module Ajudante
+
+    ' Texts of the message boxes shown, in order.
+    Public ReadOnly Mensagens As New ConcurrentQueue(Of String)
+    ' Answers for the Yes/No boxes, in order; No when empty.
+    Public ReadOnly Respostas As New ConcurrentQueue(Of DialogResult)
+    Private Vigia As Thread
+
+    Public Sub IniciarRespostas()
+        Dim Descartada As String = Nothing
+        Do While Mensagens.TryDequeue(Descartada)
+        Loop
+        Dim Resposta As DialogResult
+        Do While Respostas.TryDequeue(Resposta)
+        Loop
+        If Vigia IsNot Nothing Then Return
+        Vigia = New Thread(AddressOf Vigiar) With {.IsBackground = True}
+        Vigia.Start()
+    End Sub
+
+    Private Sub Vigiar()
+        Dim Respondidas As New HashSet(Of Form)
+        Do
+            Thread.Sleep(150)
+            Try
+                For Each Caixa As Form In Application.OpenForms.Cast(Of Form).ToList()
+                    If Caixa.GetType().Name <> "MessageBoxForm" OrElse Respondidas.Contains(Caixa) OrElse Not Caixa.Visible Then Continue For
+                    Dim Tipo As Type = Caixa.GetType()
+                    Dim Texto As String = CStr(Tipo.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Caixa))
+                    Dim Botoes As MessageBoxButtons = CType(Tipo.GetField("msgbox_buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Caixa), MessageBoxButtons)
+                    Dim Resposta As DialogResult = DialogResult.OK
+                    If Botoes = MessageBoxButtons.YesNo AndAlso Not Respostas.TryDequeue(Resposta) Then Resposta = DialogResult.No
+                    Respondidas.Add(Caixa)
+                    Mensagens.Enqueue(Texto)
+                    Caixa.BeginInvoke(Sub() Caixa.DialogResult = Resposta)
+                Next
+            Catch ex As InvalidOperationException
+            End Try
+        Loop
+    End Sub
+
+    ' Pumps the messages of this thread until the condition holds; fails after the time given.
+    Public Sub Esperar(Condicao As Func(Of Boolean), Optional Segundos As Integer = 60)
+        Dim Limite As DateTime = DateTime.Now.AddSeconds(Segundos)
+        Do Until Condicao()
+            If DateTime.Now > Limite Then Throw New TimeoutException("Mensagens: " & String.Join(" | ", Mensagens))
+            Application.DoEvents()
+            Thread.Sleep(50)
+        Loop
+    End Sub
+
+    ' Waits for a message box whose text holds the given part.
+    Public Sub EsperarMensagem(Parte As String, Optional Segundos As Integer = 60)
+        Esperar(Function() Mensagens.Any(Function(m) m.Contains(Parte)), Segundos)
+    End Sub
+
+End Module
