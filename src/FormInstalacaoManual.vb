@@ -38,8 +38,8 @@ Public Class FormInstalacaoManual
     'Baixa o Xampp
     Private Sub BackgroundWorkerBaixarXampp_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorkerBaixarXampp.DoWork
 
-        Dim USUARIO As String = "<usuario-ftp>"
-        Dim SENHA As String = "<senha-ftp>"
+        Dim USUARIO As String = "USUARIO_FTP"
+        Dim SENHA As String = "SENHA_FTP"
 
         Dim Baixar As New System.Net.WebClient()
         Baixar.Credentials = New System.Net.NetworkCredential(USUARIO, SENHA)
@@ -123,7 +123,7 @@ Public Class FormInstalacaoManual
 
         MsgBox("ATENÇÃO!!!" & vbCrLf & vbCrLf & "É de suma importancia que o XAMPP seja instalado no diretorio padrão (C:\xampp). Caso contrario, a instalação do Mysql terá que ser completamente Manual.", vbExclamation, FormInstalacaoAutomatica.NomeMensagens)
 
-        If FormInstalacaoAutomatica.InstalarOXampp(CaminhoLocal.ToString & "Xampp\Xampp\xamppx64installer.exe") = False Then
+        If FormInstalacaoAutomatica.InstalarOXampp(ArquivosTemporarios & "Xampp\Xampp\xamppx64installer.exe") = False Then
             MsgBox("Desculpe, mais não foi possivel instalar o Xampp neste computador.", vbExclamation)
         Else
 

@@ -22,6 +22,7 @@ fi
 for Projeto in cmd xampp-installer gestao-comercial receitaws; do
     dotnet build -nologo -v q "stubs/$Projeto/$Projeto.vbproj" >/dev/null
 done
+chmod +x stubs/cmd/bin/Debug/cmd.exe
 
 for Nome in ftp.alvato.example db.example www.receitaws.com.br; do
     grep -q "[[:space:]]$Nome\$" /etc/hosts || echo "127.0.0.1 $Nome" >> /etc/hosts

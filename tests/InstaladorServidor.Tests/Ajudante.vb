@@ -62,3 +62,40 @@ Public Module Ajudante
     End Sub
 
 End Module
+
+' The state the steps work on: this machine's folders, the MariaDB server and the manual screen.
+Public Module Estado
+
+    Public ReadOnly Temporarios As String = IO.Path.GetTempPath()
+    Public Const ControleXampp As String = "C:\xampp\xampp-control.exe"
+
+    Public ReadOnly Property InstaladorXampp As String
+        Get
+            Return IO.Path.Combine(Temporarios, "Xampp", "Xampp", "xamppx64installer.exe")
+        End Get
+    End Property
+
+    ' A new manual installation screen, shown (never closed: closing it ends the program).
+    Public Function NovaTela() As FormInstalacaoManual
+        IniciarRespostas()
+        Dim Tela As New FormInstalacaoManual()
+        Tela.Show()
+        Return Tela
+    End Function
+
+    Public Sub Servico(Acao As String)
+        Dim Processo As Process = Process.Start(New ProcessStartInfo("service", "mariadb " & Acao) With {.UseShellExecute = False})
+        Processo.WaitForExit()
+    End Sub
+
+    Public Function ServidorResponde() As Boolean
+        Try
+            Using Cliente As New Net.Sockets.TcpClient("127.0.0.1", 3306)
+                Return True
+            End Using
+        Catch ex As Net.Sockets.SocketException
+            Return False
+        End Try
+    End Function
+
+End Module
