@@ -10,7 +10,7 @@ Public Class FormInstalacaoManual
     Dim UsuarioBancodeDadosRoot As String = "root",
         SenhaBancodeDadosRoot As String = ""
     Dim UsuarioMasterSistema As String = "alvato",
-        SenhaMasterSistema As String = "<senha-master>"
+        SenhaMasterSistema As String = "SENHA_BANCO"
     Dim CodigoComercio, Chave, RazaoSocial, NomeFantasia, CNPJ, Tel, CEP, UF, Cidade, Bairro, Logradouro, Numero, Complemento, Tel2, WhatsApp, Email As String
     Dim BackupNuvem, AcessoRemoto, UsoFiscal As Boolean
 

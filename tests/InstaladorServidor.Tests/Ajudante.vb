@@ -83,6 +83,55 @@ Public Module Estado
         Return Tela
     End Function
 
+    ' The checkout's folder.
+    Public Function Raiz() As String
+        Dim Pasta As String = AppDomain.CurrentDomain.BaseDirectory
+        Do Until IO.Directory.Exists(IO.Path.Combine(Pasta, "stubs"))
+            Pasta = IO.Path.GetDirectoryName(Pasta.TrimEnd("/"c))
+        Loop
+        Return Pasta
+    End Function
+
+    ' Runs SQL as root on this machine's server and gives the first value of the first row.
+    Public Function Sql(Comando As String, ParamArray Valores As Object()) As Object
+        Using Conexao As New MySql.Data.MySqlClient.MySqlConnection("server=localhost;user=root;password=;")
+            Conexao.Open()
+            Using Executar As New MySql.Data.MySqlClient.MySqlCommand(Comando, Conexao)
+                For i As Integer = 0 To Valores.Length - 1
+                    Executar.Parameters.AddWithValue("@p" & i, Valores(i))
+                Next
+                Return Executar.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
+    ' The database user of step 5 and the blank database of step 6, as those steps leave them.
+    Public Sub PrepararBanco()
+        If CInt(Sql("SELECT COUNT(*) FROM mysql.user WHERE user='alvato'")) = 0 Then
+            Sql("CREATE USER 'alvato'@'%' IDENTIFIED BY 'SENHA_BANCO'; GRANT ALL PRIVILEGES ON *.* TO 'alvato'@'%';")
+        End If
+        Sql("DROP DATABASE IF EXISTS evrivan")
+        Using Conexao As New MySql.Data.MySqlClient.MySqlConnection("server=localhost;user=root;password=;")
+            Conexao.Open()
+            Call New MySql.Data.MySqlClient.MySqlScript(Conexao, IO.File.ReadAllText(IO.Path.Combine(Raiz(), "src", "evrivan.sql"))).Execute()
+        End Using
+        Sql("DELETE FROM DATABASE_NAME.tabclientes")
+    End Sub
+
+    ' Fills the "Dados da Instalação" dialog as a user does: the CNPJ typed and left, then the required fields.
+    Public Sub Preencher(Dados As FormDadosdaInstalação, Cnpj As String)
+        Dados.cnpjtxt.Focus()
+        Dados.cnpjtxt.Text = Cnpj
+        Dados.logintxt.Focus()
+        Esperar(Function() Not Dados.cnpjtxt.Enabled OrElse Dados.nometxt.Enabled, 30)
+        Dados.diavenctxt.Text = "10"
+        Dados.logintxt.Text = "master"
+        Dados.senhatxt.Text = "segredo1"
+        Dados.emailtxt.Text = "contato@exemplo.com"
+        Dados.telefone2txt.Text = "(11) 4000-0000"
+        Dados.whatsapptxt.Text = "(11) 90000-1111"
+    End Sub
+
     Public Sub Servico(Acao As String)
         Dim Processo As Process = Process.Start(New ProcessStartInfo("service", "mariadb " & Acao) With {.UseShellExecute = False})
         Processo.WaitForExit()

@@ -87,11 +87,7 @@ Public Class PassosXamppTests
     Private Sub PrepararInstalador()
         If File.Exists(InstaladorXampp) Then Return
         If Directory.Exists(Path.Combine(Temporarios, "Xampp")) Then Directory.Delete(Path.Combine(Temporarios, "Xampp"), True)
-        Dim Raiz As String = AppDomain.CurrentDomain.BaseDirectory
-        Do Until Directory.Exists(Path.Combine(Raiz, "stubs"))
-            Raiz = Path.GetDirectoryName(Raiz.TrimEnd("/"c))
-        Loop
-        IO.Compression.ZipFile.ExtractToDirectory(Path.Combine(Raiz, "stubs", "out", "ftp", "AlvaTo", "DownloadsSoftwares", "Xampp.zip"), Temporarios)
+        IO.Compression.ZipFile.ExtractToDirectory(Path.Combine(Raiz(), "stubs", "out", "ftp", "AlvaTo", "DownloadsSoftwares", "Xampp.zip"), Temporarios)
     End Sub
 
 End Class
