@@ -17,7 +17,7 @@ Public Class WscriptShell
 
         Public Sub Save()
             Directory.CreateDirectory(Path.GetDirectoryName(Path.GetFullPath(FullName)))
-            File.WriteAllText(FullName, "[InternetShortcut]" & vbCrLf & "URL=file://" & TargetPath & vbCrLf)
+            File.WriteAllText(FullName, "TargetPath=" & TargetPath & vbCrLf)
         End Sub
     End Class
 
