@@ -4,7 +4,7 @@
 #  - points ftp.alvato.example, db.example and www.receitaws.com.br at 127.0.0.1 in /etc/hosts
 #  - sets up MariaDB as XAMPP's MySQL (root without password over TCP, no STRICT_TRANS_TABLES) and the vendor's database
 #  - builds Xampp.zip and CalmeDex.zip into stubs/out/ftp and serves them over FTP (port 21)
-#  - serves the CNPJ service over HTTPS (port 443) with a self-signed certificate that this machine trusts
+#  - serves the CNPJ service over HTTPS (port 443) with a self-signed certificate (kept in /etc/receitaws-stub) that this machine trusts
 set -e
 cd "$(dirname "$0")/.."
 RAIZ=$PWD
@@ -42,17 +42,22 @@ esperar 3306
 mariadb -uroot -e "ALTER USER 'root'@'localhost' IDENTIFIED VIA mysql_native_password USING PASSWORD('')"
 mariadb -uroot < stubs/vendor-db.sql
 
-# Certificate of the CNPJ service
-mkdir -p "$OUT/cert"
-if [ ! -f "$OUT/cert/receitaws.pfx" ]; then
+# Certificate of the CNPJ service: one per machine, trusted by the system and by Mono
+CERT=/etc/receitaws-stub
+if [ ! -f $CERT/receitaws.pfx ]; then
+    mkdir -p $CERT
     openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj "/CN=www.receitaws.com.br" \
-        -addext "subjectAltName=DNS:www.receitaws.com.br" -keyout "$OUT/cert/receitaws.key" -out "$OUT/cert/receitaws.crt" 2>/dev/null
+        -addext "subjectAltName=DNS:www.receitaws.com.br" -keyout $CERT/receitaws.key -out $CERT/receitaws.crt 2>/dev/null
     openssl pkcs12 -export -passout pass: -keypbe PBE-SHA1-3DES -certpbe PBE-SHA1-3DES -macalg sha1 \
-        -inkey "$OUT/cert/receitaws.key" -in "$OUT/cert/receitaws.crt" -out "$OUT/cert/receitaws.pfx"
+        -inkey $CERT/receitaws.key -in $CERT/receitaws.crt -out $CERT/receitaws.pfx
 fi
-if ! cmp -s "$OUT/cert/receitaws.crt" /usr/local/share/ca-certificates/receitaws-stub.crt; then
-    cp "$OUT/cert/receitaws.crt" /usr/local/share/ca-certificates/receitaws-stub.crt
+if ! cmp -s $CERT/receitaws.crt /usr/local/share/ca-certificates/receitaws-stub.crt; then
+    for Antigo in /usr/share/.mono/certs/Trust/*; do
+        openssl x509 -inform der -in "$Antigo" -noout -subject 2>/dev/null | grep -q receitaws && rm -f "$Antigo"
+    done
+    cp $CERT/receitaws.crt /usr/local/share/ca-certificates/receitaws-stub.crt
     update-ca-certificates >/dev/null 2>&1
+    cert-sync --quiet /etc/ssl/certs/ca-certificates.crt >/dev/null 2>&1 || true
 fi
 
 # Zips served by the FTP stand-in
@@ -67,11 +72,15 @@ cp stubs/gestao-comercial/ACBrLib.ini "$ETAPA/CalmeDex/CalmeDex/"
 rm -f "$FTP/Xampp.zip" "$FTP/CalmeDex/CalmeDex.zip"
 (cd "$ETAPA" && python3 -m zipfile -c "$FTP/Xampp.zip" Xampp && python3 -m zipfile -c "$FTP/CalmeDex/CalmeDex.zip" CalmeDex)
 
+# The servers are started anew, from this checkout
+pkill -f "pyftpdlib -i 127.0.0.1 -p 21" || true
+pkill -f "receitaws.exe" || true
+for _ in $(seq 50); do aberta 21 || aberta 443 || break; sleep 0.2; done
 if ! aberta 21; then
     setsid nohup /usr/bin/python3 -m pyftpdlib -i 127.0.0.1 -p 21 -u USUARIO_FTP -P SENHA_FTP -d "$OUT/ftp" > "$OUT/ftp.log" 2>&1 < /dev/null &
 fi
 if ! aberta 443; then
-    setsid nohup mono stubs/receitaws/bin/Debug/receitaws.exe stubs/receitaws/empresas.json "$OUT/cert/receitaws.pfx" > "$OUT/receitaws.log" 2>&1 < /dev/null &
+    setsid nohup mono stubs/receitaws/bin/Debug/receitaws.exe stubs/receitaws/empresas.json $CERT/receitaws.pfx > "$OUT/receitaws.log" 2>&1 < /dev/null &
 fi
 esperar 21
 esperar 443

@@ -45,6 +45,7 @@ Public Class PassosBancoTests
                                      Preencher(Dados, "12345678000195")
                                      Dados.chbbackupnuvem.Checked = True
                                      Dados.btnFinalizarInstalacao.PerformClick()
+                                     If Dados.Visible Then Dados.Close()
                                  End Sub
         Relogio.Start()
 
