@@ -3,11 +3,28 @@ Imports System.Text.RegularExpressions
 ' The "Dados da Instalação" dialog: CNPJ look-up, options, key and the registration on the vendor database.
 Public Class DadosdaInstalacaoTests
 
-    Private Function NovoDialogo() As FormDadosdaInstalação
+    Private Sub Recomecar()
         IniciarRespostas()
         Sql("DELETE FROM DATABASE_NAME.tabclientes")
+    End Sub
+
+    Private Function NovoDialogo() As FormDadosdaInstalação
+        Recomecar()
         Dim Dados As New FormDadosdaInstalação()
         Dados.Show()
+        Return Dados
+    End Function
+
+    ' A new dialog filled for the CNPJ given, with the key typed (none: "Ainda não tenho a chave"), and "Próximo" clicked.
+    Private Function Registrar(Chave As String) As FormDadosdaInstalação
+        Dim Dados As New FormDadosdaInstalação()
+        Dados.Show()
+        Preencher(Dados, "11222333000181")
+        If Chave <> "" Then
+            Dados.chbteste.Checked = False
+            Dados.chavetxt.Text = Chave
+        End If
+        Dados.btnFinalizarInstalacao.PerformClick()
         Return Dados
     End Function
 
@@ -73,28 +90,20 @@ Public Class DadosdaInstalacaoTests
 
     <Fact>
     Public Sub ChaveEmBrancoEhGeradaDeOitoEhAceitaEOutrasSaoRecusadas()
-        Dim Dados As FormDadosdaInstalação = NovoDialogo()
-        Preencher(Dados, "11222333000181")
-        Dados.btnFinalizarInstalacao.PerformClick()
+        Recomecar()
+        Registrar("")
         Assert.Matches(New Regex("^[A-Z0-9]{4}-[A-Z0-9]{4}$"), CStr(Sql("SELECT chave FROM DATABASE_NAME.tabclientes")))
 
-        Dados = NovoDialogo()
-        Preencher(Dados, "11222333000181")
-        Dados.chbteste.Checked = False
-        Dados.chavetxt.Text = "ABC12"
-        Dados.btnFinalizarInstalacao.PerformClick()
+        Recomecar()
+        Registrar("ABC12")
         Assert.Contains("Desculpe, mais a 'Chave do Software' está incorreta.", Mensagens)
         Assert.Equal(0L, Registros())
 
         ' Eight characters are taken (under Mono the MaskedTextBox loses them when its mask comes back; see the README).
-        Dados = NovoDialogo()
-        Preencher(Dados, "11222333000181")
-        Dados.chbteste.Checked = False
-        Dados.chavetxt.Text = "ABCD1234"
-        Dados.btnFinalizarInstalacao.PerformClick()
+        Recomecar()
+        Assert.Equal(DialogResult.OK, Registrar("ABCD1234").DialogResult)
         Assert.DoesNotContain("Desculpe, mais a 'Chave do Software' está incorreta.", Mensagens)
         Assert.Equal(1L, Registros())
-        Assert.Equal(DialogResult.OK, Dados.DialogResult)
     End Sub
 
     <Fact>
@@ -110,22 +119,13 @@ Public Class DadosdaInstalacaoTests
 
     <Fact>
     Public Sub CNPJEChaveJaRegistradosSaoAtualizadosOuRecusadosQuandoInstalados()
-        Dim Dados As FormDadosdaInstalação = NovoDialogo()
-        Dim Registrar = Function() As FormDadosdaInstalação
-                            Dim Dialogo As New FormDadosdaInstalação()
-                            Dialogo.Show()
-                            Preencher(Dialogo, "11222333000181")
-                            Dialogo.chbteste.Checked = False
-                            Dialogo.chavetxt.Text = "WXYZ5678"
-                            Dialogo.btnFinalizarInstalacao.PerformClick()
-                            Return Dialogo
-                        End Function
-        Dim Codigo As String = Registrar().codigotxt.Text
+        Recomecar()
+        Dim Codigo As String = Registrar("WXYZ5678").codigotxt.Text
         Assert.Equal(1L, Registros())
 
         ' Already there and not installed: updated.
         Sql("UPDATE DATABASE_NAME.tabclientes SET nome='Y', status=0")
-        Dados = Registrar()
+        Dim Dados As FormDadosdaInstalação = Registrar("WXYZ5678")
         Assert.Equal(DialogResult.OK, Dados.DialogResult)
         Assert.Equal(Codigo, Dados.codigotxt.Text)
         Assert.Equal(1L, Registros())
@@ -133,7 +133,7 @@ Public Class DadosdaInstalacaoTests
 
         ' Already marked installed: refused.
         Sql("UPDATE DATABASE_NAME.tabclientes SET sistemainstalado=1, nome='Z'")
-        Dados = Registrar()
+        Dados = Registrar("WXYZ5678")
         Assert.Contains(Mensagens, Function(m) m.Contains("já existe um servidor ativo com está chave e este CNPJ"))
         Assert.Equal(DialogResult.Cancel, Dados.DialogResult)
         Assert.Equal("Z", Sql("SELECT nome FROM DATABASE_NAME.tabclientes"))
