@@ -68,12 +68,9 @@ Public Module Estado
 
     Public ReadOnly Temporarios As String = IO.Path.GetTempPath()
     Public Const ControleXampp As String = "C:\xampp\xampp-control.exe"
-
-    Public ReadOnly Property InstaladorXampp As String
-        Get
-            Return IO.Path.Combine(Temporarios, "Xampp", "Xampp", "xamppx64installer.exe")
-        End Get
-    End Property
+    Public ReadOnly PastaXampp As String = IO.Path.Combine(Temporarios, "Xampp")
+    Public ReadOnly InstaladorXampp As String = IO.Path.Combine(PastaXampp, "Xampp", "xamppx64installer.exe")
+    Private Const ConexaoRoot As String = "server=localhost;user=root;password=;"
 
     ' A new manual installation screen, shown (never closed: closing it ends the program).
     Public Function NovaTela() As FormInstalacaoManual
@@ -94,7 +91,7 @@ Public Module Estado
 
     ' Runs SQL as root on this machine's server and gives the first value of the first row.
     Public Function Sql(Comando As String, ParamArray Valores As Object()) As Object
-        Using Conexao As New MySql.Data.MySqlClient.MySqlConnection("server=localhost;user=root;password=;")
+        Using Conexao As New MySql.Data.MySqlClient.MySqlConnection(ConexaoRoot)
             Conexao.Open()
             Using Executar As New MySql.Data.MySqlClient.MySqlCommand(Comando, Conexao)
                 For i As Integer = 0 To Valores.Length - 1
@@ -111,7 +108,7 @@ Public Module Estado
             Sql("CREATE USER 'alvato'@'%' IDENTIFIED BY 'SENHA_BANCO'; GRANT ALL PRIVILEGES ON *.* TO 'alvato'@'%';")
         End If
         Sql("DROP DATABASE IF EXISTS evrivan")
-        Using Conexao As New MySql.Data.MySqlClient.MySqlConnection("server=localhost;user=root;password=;")
+        Using Conexao As New MySql.Data.MySqlClient.MySqlConnection(ConexaoRoot)
             Conexao.Open()
             Call New MySql.Data.MySqlClient.MySqlScript(Conexao, IO.File.ReadAllText(IO.Path.Combine(Raiz(), "src", "evrivan.sql"))).Execute()
         End Using
@@ -120,9 +117,7 @@ Public Module Estado
 
     ' Fills the "Dados da Instalação" dialog as a user does: the CNPJ typed and left, then the required fields.
     Public Sub Preencher(Dados As FormDadosdaInstalação, Cnpj As String)
-        Dados.cnpjtxt.Focus()
-        Dados.cnpjtxt.Text = Cnpj
-        Dados.logintxt.Focus()
+        DigitarCnpj(Dados, Cnpj)
         Esperar(Function() Not Dados.cnpjtxt.Enabled OrElse Dados.nometxt.Enabled, 30)
         Dados.diavenctxt.Text = "10"
         Dados.logintxt.Text = "master"
@@ -130,6 +125,13 @@ Public Module Estado
         Dados.emailtxt.Text = "contato@exemplo.com"
         Dados.telefone2txt.Text = "(11) 4000-0000"
         Dados.whatsapptxt.Text = "(11) 90000-1111"
+    End Sub
+
+    ' Types the CNPJ and leaves the field, which checks it and looks the company up.
+    Public Sub DigitarCnpj(Dados As FormDadosdaInstalação, Cnpj As String)
+        Dados.cnpjtxt.Focus()
+        Dados.cnpjtxt.Text = Cnpj
+        Dados.logintxt.Focus()
     End Sub
 
     Public Sub Servico(Acao As String)

@@ -58,16 +58,12 @@ Public Class DadosdaInstalacaoTests
     <Fact>
     Public Sub CNPJComDigitoErradoEhRecusadoEDesconhecidoAbreOsCamposParaDigitar()
         Dim Dados As FormDadosdaInstalação = NovoDialogo()
-        Dados.cnpjtxt.Focus()
-        Dados.cnpjtxt.Text = "12345678000196"
-        Dados.logintxt.Focus()
+        DigitarCnpj(Dados, "12345678000196")
         Assert.Contains("Desculpe, mais o CNPJ digitado está inválido.", Mensagens)
         Assert.Equal("", Dados.cnpjtxt.Text.Replace(".", "").Replace("/", "").Replace("-", "").Trim())
         Assert.False(Dados.nometxt.Enabled)
 
-        Dados.cnpjtxt.Focus()
-        Dados.cnpjtxt.Text = "45678901000175"
-        Dados.logintxt.Focus()
+        DigitarCnpj(Dados, "45678901000175")
         EsperarMensagem("Não foi possível obter AS informações do CNPJ.")
         Assert.True(Dados.nometxt.Enabled)
         Assert.True(Dados.cidadetxt.Enabled)

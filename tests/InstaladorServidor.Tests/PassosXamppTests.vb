@@ -5,7 +5,7 @@ Public Class PassosXamppTests
 
     <Fact>
     Public Sub BaixarXamppBaixaEExtraiOInstaladorEPerguntaAntesDeBaixarDeNovo()
-        If Directory.Exists(Path.Combine(Temporarios, "Xampp")) Then Directory.Delete(Path.Combine(Temporarios, "Xampp"), True)
+        If Directory.Exists(PastaXampp) Then Directory.Delete(PastaXampp, True)
         File.Delete(Path.Combine(Temporarios, "Xampp.zip"))
 
         Dim Tela As FormInstalacaoManual = NovaTela()
@@ -14,19 +14,19 @@ Public Class PassosXamppTests
         Assert.True(File.Exists(InstaladorXampp))
 
         ' Already there: No keeps the extracted folder, Yes deletes it and downloads anew.
-        File.WriteAllText(Path.Combine(Temporarios, "Xampp", "marca.txt"), "")
+        File.WriteAllText(Path.Combine(PastaXampp, "marca.txt"), "")
         Tela = NovaTela()
         Respostas.Enqueue(DialogResult.No)
         Tela.btnBaixarXampp.PerformClick()
         EsperarMensagem("Xampp baixado com sucesso.")
         Assert.Contains(Mensagens, Function(m) m.Contains("deseja baixa-lo novamente"))
-        Assert.True(File.Exists(Path.Combine(Temporarios, "Xampp", "marca.txt")))
+        Assert.True(File.Exists(Path.Combine(PastaXampp, "marca.txt")))
 
         Tela = NovaTela()
         Respostas.Enqueue(DialogResult.Yes)
         Tela.btnBaixarXampp.PerformClick()
         EsperarMensagem("Xampp baixado com sucesso.")
-        Assert.False(File.Exists(Path.Combine(Temporarios, "Xampp", "marca.txt")))
+        Assert.False(File.Exists(Path.Combine(PastaXampp, "marca.txt")))
         Assert.True(File.Exists(InstaladorXampp))
     End Sub
 
@@ -86,7 +86,7 @@ Public Class PassosXamppTests
     ' The installer extracted as step 1 leaves it, from the FTP stand-in's zip.
     Private Sub PrepararInstalador()
         If File.Exists(InstaladorXampp) Then Return
-        If Directory.Exists(Path.Combine(Temporarios, "Xampp")) Then Directory.Delete(Path.Combine(Temporarios, "Xampp"), True)
+        If Directory.Exists(PastaXampp) Then Directory.Delete(PastaXampp, True)
         IO.Compression.ZipFile.ExtractToDirectory(Path.Combine(Raiz(), "stubs", "out", "ftp", "AlvaTo", "DownloadsSoftwares", "Xampp.zip"), Temporarios)
     End Sub
 
