@@ -1,12 +1,11 @@
 Imports System.IO
 
-' Step 8: download and install the management application, against the FTP stand-in.
-' Under Mono the step stops after the install: Mono's My.Computer.FileSystem.DeleteFile(file, UIOption, RecycleOption)
-' deletes a directory instead, so the zip stays and the shortcut and the start are not reached (see the README).
+' Step 8: download, install and start the management application, against the FTP stand-in.
 Public Class PassoSoftwareTests
 
     Private ReadOnly Instalada As String = Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "CalmeDex")
     Private ReadOnly Aplicacao As String = Path.Combine(Instalada, "CalmeDex", "AlvaTo - Gestao Comercial.exe")
+    Private ReadOnly Atalho As String = Path.Combine(My.Computer.FileSystem.SpecialDirectories.Desktop, "AlvaTo Gestao Comercial.lnk")
 
     Private Sub BaixarSoftware()
         NovaTela().btnBaixarSoftware.PerformClick()
@@ -14,14 +13,19 @@ Public Class PassoSoftwareTests
     End Sub
 
     <Fact>
-    Public Sub BaixarSoftwareInstalaAAplicacaoEmDocumentos()
+    Public Sub BaixarSoftwareInstalaEIniciaAAplicacaoEmDocumentos()
         If Directory.Exists(Instalada) Then Directory.Delete(Instalada, True)
+        If File.Exists(Atalho) Then File.Delete(Atalho)
+        Dim Iniciado As String = Path.Combine(Instalada, "CalmeDex", "iniciado.log")
 
         BaixarSoftware()
 
         Assert.True(File.Exists(Aplicacao))
         Assert.True(File.Exists(Path.Combine(Instalada, "CalmeDex", "ACBrLib.ini")))
         Assert.True(File.Exists(Path.Combine(Instalada, "InstaladorCalmeDex.exe")))
+        Assert.False(File.Exists(Path.Combine(Temporarios, "CalmeDex.zip")))
+        Assert.Contains("AlvaTo - Gestao Comercial.exe", File.ReadAllText(Atalho))
+        Esperar(Function() File.Exists(Iniciado) AndAlso File.ReadAllLines(Iniciado).Length > 0, 30)
     End Sub
 
     <Fact>
