@@ -1,4 +1,4 @@
--- Banco de dados zerado que o 5º Passo ("Subir Banco de Dados") importa.
+-- Banco de dados zerado que o 6º Passo ("Subir Banco de Dados") importa.
 -- Tabelas e chaves copiadas do dump do programa (ImportaroBancodeDados, CriarChavesdoBancodeDados),
 -- somente as que o 7º Passo preenche; tabgeral leva a coluna versaobanco, que AlterarTabelaGeral grava.
 
