@@ -150,7 +150,7 @@ Public Class FormDadosdaInstalação
 
     Private Sub AdicionarParametros(comando As MySqlCommand)
         comando.Parameters.AddWithValue("@nome", nomefantasiatxt.Text)
-        comando.Parameters.AddWithValue("@mensal", valormensallbl.Text.Replace(".", "").Replace(",", "."))
+        comando.Parameters.AddWithValue("@mensal", Regex.Replace(valormensallbl.Text, "[^\d,]", "").Replace(",", "."))
         comando.Parameters.AddWithValue("@telefone", telefonetxt.Text)
         comando.Parameters.AddWithValue("@whatsapp", whatsapptxt.Text)
         comando.Parameters.AddWithValue("@cep", ceptxt.Text)

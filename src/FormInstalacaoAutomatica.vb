@@ -2028,7 +2028,7 @@ COMMIT;
                 Dim ComandoSQL As String = "INSERT INTO `tabgeral` SET 
                                                             id_geral='1', 
                                                             ultimobackupnuvem=NOW(), 
-                                                            versaobanco='57', 
+                                                            versao='57', 
                                                             razaosocial=@razaosocial, 
                                                             endereco=@endereco, 
                                                             nomefantasia=@nomefantasia, 

@@ -1,6 +1,6 @@
 -- Banco de dados zerado que o 6º Passo ("Subir Banco de Dados") importa.
 -- Tabelas e chaves copiadas do dump do programa (ImportaroBancodeDados, CriarChavesdoBancodeDados),
--- somente as que o 7º Passo preenche; tabgeral leva a coluna versaobanco, que AlterarTabelaGeral grava.
+-- somente as que o 7º Passo preenche.
 
 SET SQL_MODE = 'NO_AUTO_VALUE_ON_ZERO';
 SET time_zone = '+00:00';
@@ -91,7 +91,6 @@ CREATE TABLE `tabgeral` (
   `id_geral` int(11) NOT NULL,
   `ultimobackupnuvem` date NOT NULL,
   `versao` int(11) NOT NULL,
-  `versaobanco` int(11) NOT NULL DEFAULT 0,
   `razaosocial` varchar(50) NOT NULL,
   `ie` varchar(20) NOT NULL,
   `im` varchar(20) NOT NULL,
