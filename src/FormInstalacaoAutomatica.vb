@@ -134,6 +134,12 @@ Public Class FormInstalacaoAutomatica
                 Return False
             End If
 
+            'Cria as chaves do Banco de Dados:
+            If CriarChavesdoBancodeDados() = False Then
+                MsgBox("O Banco de dados está instalado, e foi inicializado, porem, não foi possivel criar as chaves do Banco de Dados do sistema.", MsgBoxStyle.Exclamation, NomeMensagens)
+                Return False
+            End If
+
             'Cadastra o funcionario master:
             BackgroundWorkerInstalandoServidor.ReportProgress(10)
             If CadastraFuncionarioMaster(UsuarioMasterSistema, SenhaMasterSistema) = False Then

@@ -80,6 +80,13 @@ Public Module Estado
         Return Tela
     End Function
 
+    ' The installer extracted as step 1 leaves it, from the FTP stand-in's zip.
+    Public Sub PrepararInstalador()
+        If IO.File.Exists(InstaladorXampp) Then Return
+        If IO.Directory.Exists(PastaXampp) Then IO.Directory.Delete(PastaXampp, True)
+        IO.Compression.ZipFile.ExtractToDirectory(IO.Path.Combine(Raiz(), "stubs", "out", "ftp", "AlvaTo", "DownloadsSoftwares", "Xampp.zip"), Temporarios)
+    End Sub
+
     ' The checkout's folder.
     Public Function Raiz() As String
         Dim Pasta As String = AppDomain.CurrentDomain.BaseDirectory

@@ -65,4 +65,24 @@ Public Class PassosBancoTests
         Assert.Equal(23L, CLng(Sql("SELECT COUNT(*) FROM evrivan.tabpagamentoscadastrados")))
     End Sub
 
+    ' The automatic installation (its option stays disabled on the start window): what its worker runs once its
+    ' dialog has filled the company's fields, here with XAMPP installed and its MySQL running.
+    <Fact>
+    Public Sub InstalacaoAutomaticaCriaOBancoComSuasChavesECadastraAEmpresa()
+        Sql("DROP USER IF EXISTS 'alvato'@'%'")
+        Sql("DROP DATABASE IF EXISTS evrivan")
+        PrepararInstalador()
+        IniciarRespostas()
+        Assert.True(New FormInstalacaoAutomatica().InstalarOXampp(InstaladorXampp))
+        Dim Tela As New FormInstalacaoAutomatica()
+        For Each Campo As Reflection.FieldInfo In GetType(FormInstalacaoAutomatica).GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            If Campo.FieldType Is GetType(String) AndAlso Campo.GetValue(Tela) Is Nothing Then Campo.SetValue(Tela, "1")
+        Next
+
+        Assert.True(Tela.EfetuarDownloadXAMPP("ftp://ftp.alvato.example/AlvaTo/DownloadsSoftwares", Temporarios))
+
+        Assert.Equal(57, CInt(Sql("SELECT versao FROM evrivan.tabgeral")))
+        Assert.Equal("auto_increment", Sql("SELECT extra FROM information_schema.columns WHERE table_schema='evrivan' AND table_name='tabclientes' AND column_name='id_cliente'"))
+    End Sub
+
 End Class

@@ -83,11 +83,4 @@ Public Class PassosXamppTests
         End Try
     End Sub
 
-    ' The installer extracted as step 1 leaves it, from the FTP stand-in's zip.
-    Private Sub PrepararInstalador()
-        If File.Exists(InstaladorXampp) Then Return
-        If Directory.Exists(PastaXampp) Then Directory.Delete(PastaXampp, True)
-        IO.Compression.ZipFile.ExtractToDirectory(Path.Combine(Raiz(), "stubs", "out", "ftp", "AlvaTo", "DownloadsSoftwares", "Xampp.zip"), Temporarios)
-    End Sub
-
 End Class
