@@ -99,6 +99,10 @@ Public Class FormInstalacaoManual
         lblinformacoes.Visible = False
         lblinformacoes.Text = "Arquivo Baixado com Sucesso."
         Me.Size = TamanhoNormal
+        If e.Error IsNot Nothing Then
+            MsgBox("Desculpe, mais não foi possivel baixar o XAMPP." & vbCrLf & vbCrLf & e.Error.Message, MsgBoxStyle.Exclamation, FormInstalacaoAutomatica.NomeMensagens)
+            btnBaixarXampp.Enabled = True
+        End If
     End Sub
 
     'Instalando o Xampp

@@ -8,7 +8,18 @@ Public Class PassosXamppTests
         If Directory.Exists(PastaXampp) Then Directory.Delete(PastaXampp, True)
         File.Delete(Path.Combine(Temporarios, "Xampp.zip"))
 
+        ' Not on the server: the failure is told and the step can be taken again.
+        Dim NoServidor As String = Path.Combine(Raiz(), "stubs", "out", "ftp", "AlvaTo", "DownloadsSoftwares", "Xampp.zip")
+        File.Move(NoServidor, NoServidor & ".fora")
         Dim Tela As FormInstalacaoManual = NovaTela()
+        Try
+            Tela.btnBaixarXampp.PerformClick()
+            EsperarMensagem("não foi possivel baixar o XAMPP")
+            Esperar(Function() Tela.btnBaixarXampp.Enabled)
+        Finally
+            File.Move(NoServidor & ".fora", NoServidor)
+        End Try
+
         Tela.btnBaixarXampp.PerformClick()
         EsperarMensagem("Xampp baixado com sucesso.")
         Assert.True(File.Exists(InstaladorXampp))
