@@ -71,7 +71,7 @@ Public Class FormInstalacaoAutomatica
                     End If
                 Else
                     BackgroundWorkerInstalandoServidor.ReportProgress(3)
-                    lblinformacoes.Text = "Baixando XAMPP..."
+                    Invoke(Sub() lblinformacoes.Text = "Baixando XAMPP...")
                     myWebClient.DownloadFile(CaminhoFTP & "/Xampp.zip", CaminhodasBibliotecas.ToString & "Xampp.zip")
                 End If
 
@@ -2351,6 +2351,7 @@ COMMIT;
 
             Catch ex As Exception
                 MessageBox.Show("Erro : " & ex.Message, "Erro Arquivo ZIP", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return False
             End Try
 
             Return True

@@ -57,7 +57,7 @@ Public Class FormInstalacaoManual
         Else
 
             Me.BackgroundWorkerBaixarXampp.ReportProgress(3)
-            lblinformacoes.Text = "Baixando XAMPP..."
+            Invoke(Sub() lblinformacoes.Text = "Baixando XAMPP...")
             Baixar.DownloadFile(CaminhoFTP & "/Xampp.zip", ArquivosTemporarios.ToString & "Xampp.zip")
 
         End If
@@ -123,6 +123,7 @@ Public Class FormInstalacaoManual
 
         If File.Exists("C:\xampp\xampp-control.exe") Then
             MsgBox("Desculpe, mais parece que o XAMPP já esta instalado.", vbExclamation, FormInstalacaoAutomatica.NomeMensagens)
+            Exit Sub
         End If
 
         MsgBox("ATENÇÃO!!!" & vbCrLf & vbCrLf & "É de suma importancia que o XAMPP seja instalado no diretorio padrão (C:\xampp). Caso contrario, a instalação do Mysql terá que ser completamente Manual.", vbExclamation, FormInstalacaoAutomatica.NomeMensagens)
@@ -546,6 +547,8 @@ Public Class FormInstalacaoManual
                     End Using
                 End Using
 
+                'Apaga o Arquivo SQL
+                IO.File.Delete(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "evrivan.sql"))
                 MsgBox("Banco de dados instalado com sucesso.")
             Catch ex As Exception
                 MsgBox("Desculpe, mas ocorreu um erro ao efetuar a importação." & vbCrLf & vbCrLf & ex.ToString, MsgBoxStyle.Exclamation, "AlvaTo - Instalação do Servidor")
@@ -559,8 +562,6 @@ Public Class FormInstalacaoManual
                 End Using
 
                 conn.Close()
-                'Apaga o Arquivo SQL
-                IO.File.Delete(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "evrivan.sql"))
             End Try
 
         End Using
