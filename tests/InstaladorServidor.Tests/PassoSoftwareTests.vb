@@ -30,7 +30,10 @@ Public Class PassoSoftwareTests
 
     <Fact>
     Public Sub BaixarSoftwareDeNovoAtualizaOsArquivosMenosOsDaACBr()
-        If Not File.Exists(Path.Combine(Instalada, "InstaladorCalmeDex.exe")) Then BaixarSoftware()
+        If Not File.Exists(Path.Combine(Instalada, "InstaladorCalmeDex.exe")) Then
+            If Directory.Exists(Instalada) Then Directory.Delete(Instalada, True)
+            BaixarSoftware()
+        End If
         Dim Configuracao As String = Path.Combine(Instalada, "CalmeDex", "ACBrLib.ini")
         File.WriteAllText(Aplicacao, "versão antiga")
         File.WriteAllText(Configuracao, "configuração do cliente")

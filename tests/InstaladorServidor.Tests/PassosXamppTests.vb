@@ -10,14 +10,15 @@ Public Class PassosXamppTests
 
         ' Not on the server: the failure is told and the step can be taken again.
         Dim NoServidor As String = Path.Combine(Raiz(), "stubs", "out", "ftp", "AlvaTo", "DownloadsSoftwares", "Xampp.zip")
-        File.Move(NoServidor, NoServidor & ".fora")
+        Dim Zip As Byte() = File.ReadAllBytes(NoServidor)
         Dim Tela As FormInstalacaoManual = NovaTela()
         Try
+            File.Delete(NoServidor)
             Tela.btnBaixarXampp.PerformClick()
             EsperarMensagem("não foi possivel baixar o XAMPP")
             Esperar(Function() Tela.btnBaixarXampp.Enabled)
         Finally
-            File.Move(NoServidor & ".fora", NoServidor)
+            File.WriteAllBytes(NoServidor, Zip)
         End Try
 
         Tela.btnBaixarXampp.PerformClick()
