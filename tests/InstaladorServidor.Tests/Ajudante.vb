@@ -70,6 +70,8 @@ Public Module Estado
     Public Const ControleXampp As String = "C:\xampp\xampp-control.exe"
     Public ReadOnly PastaXampp As String = IO.Path.Combine(Temporarios, "Xampp")
     Public ReadOnly InstaladorXampp As String = IO.Path.Combine(PastaXampp, "Xampp", "xamppx64installer.exe")
+    ' The XAMPP zip on the FTP stand-in.
+    Public ReadOnly XamppNoServidor As String = IO.Path.Combine(Raiz(), "stubs", "out", "ftp", "AlvaTo", "DownloadsSoftwares", "Xampp.zip")
     Private Const ConexaoRoot As String = "server=localhost;user=root;password=;"
 
     ' A new manual installation screen, shown (never closed: closing it ends the program).
@@ -84,7 +86,7 @@ Public Module Estado
     Public Sub PrepararInstalador()
         If IO.File.Exists(InstaladorXampp) Then Return
         If IO.Directory.Exists(PastaXampp) Then IO.Directory.Delete(PastaXampp, True)
-        IO.Compression.ZipFile.ExtractToDirectory(IO.Path.Combine(Raiz(), "stubs", "out", "ftp", "AlvaTo", "DownloadsSoftwares", "Xampp.zip"), Temporarios)
+        IO.Compression.ZipFile.ExtractToDirectory(XamppNoServidor, Temporarios)
     End Sub
 
     ' The checkout's folder.

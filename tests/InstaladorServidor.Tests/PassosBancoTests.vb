@@ -73,8 +73,8 @@ Public Class PassosBancoTests
         Sql("DROP DATABASE IF EXISTS evrivan")
         PrepararInstalador()
         IniciarRespostas()
-        Assert.True(New FormInstalacaoAutomatica().InstalarOXampp(InstaladorXampp))
         Dim Tela As New FormInstalacaoAutomatica()
+        Assert.True(Tela.InstalarOXampp(InstaladorXampp))
         For Each Campo As Reflection.FieldInfo In GetType(FormInstalacaoAutomatica).GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             If Campo.FieldType Is GetType(String) AndAlso Campo.GetValue(Tela) Is Nothing Then Campo.SetValue(Tela, "1")
         Next

@@ -9,16 +9,15 @@ Public Class PassosXamppTests
         File.Delete(Path.Combine(Temporarios, "Xampp.zip"))
 
         ' Not on the server: the failure is told and the step can be taken again.
-        Dim NoServidor As String = Path.Combine(Raiz(), "stubs", "out", "ftp", "AlvaTo", "DownloadsSoftwares", "Xampp.zip")
-        Dim Zip As Byte() = File.ReadAllBytes(NoServidor)
+        Dim Zip As Byte() = File.ReadAllBytes(XamppNoServidor)
         Dim Tela As FormInstalacaoManual = NovaTela()
         Try
-            File.Delete(NoServidor)
+            File.Delete(XamppNoServidor)
             Tela.btnBaixarXampp.PerformClick()
             EsperarMensagem("não foi possivel baixar o XAMPP")
             Esperar(Function() Tela.btnBaixarXampp.Enabled)
         Finally
-            File.WriteAllBytes(NoServidor, Zip)
+            File.WriteAllBytes(XamppNoServidor, Zip)
         End Try
 
         Tela.btnBaixarXampp.PerformClick()
