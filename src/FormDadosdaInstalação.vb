@@ -95,8 +95,7 @@ Public Class FormDadosdaInstalação
                     Case 0
                         select1 = "INSERT INTO tabclientes SET razaosocial=@razaosocial, cnpj=@cnpj, chave=@chave, diavencimento=@diavencimento, 
                                 versao=(SELECT tab2.versao FROM tabclientes AS tab2 WHERE tab2.nomesistema='AlvaTo - Gestão Comercial' LIMIT 1), " & update2 & ", status=1;"
-                        Dim MysqlComand1 As New MySqlCommand
-                        MysqlComand1 = New MySqlCommand(select1, MysqlConn)
+                        Dim MysqlComand1 As New MySqlCommand(select1, MysqlConn)
                         MysqlComand1.Parameters.AddWithValue("@razaosocial", nometxt.Text)
                         MysqlComand1.Parameters.AddWithValue("@cnpj", cnpjtxt.Text)
                         MysqlComand1.Parameters.AddWithValue("@chave", chave)
@@ -130,8 +129,7 @@ Public Class FormDadosdaInstalação
 
                         select1 = "UPDATE tabclientes SET " & update2 & ", status=1 WHERE id_cliente=@id_cliente;"
 
-                        Dim MysqlComand As New MySqlCommand
-                        MysqlComand = New MySqlCommand(select1, MysqlConn)
+                        Dim MysqlComand As New MySqlCommand(select1, MysqlConn)
                         AdicionarParametros(MysqlComand)
                         MysqlComand.Parameters.AddWithValue("@id_cliente", codigotxt.Text)
                         MysqlComand.ExecuteNonQuery()

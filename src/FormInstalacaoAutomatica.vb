@@ -53,7 +53,6 @@ Public Class FormInstalacaoAutomatica
     Public Function EfetuarDownloadXAMPP(CaminhoFTP As String, ByRef CaminhoLocal As String) As Boolean
         Try
             Dim CaminhodasBibliotecas As String = My.Computer.FileSystem.SpecialDirectories.Temp & "\"
-            Dim CaminhodoMeusDocumentos As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\"
 
             If File.Exists("C:\xampp\xampp-control.exe") = False Then
                 Dim UsuarioFTP = "USUARIO_FTP"
@@ -64,33 +63,33 @@ Public Class FormInstalacaoAutomatica
                     Dim resultado As Integer = MsgBox("O Arquivo XAMPP já consta no computador, deseja baixa-lo novamente?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "AlvaTo - Servidor")
                     If resultado = vbYes Then
                         BackgroundWorkerInstalandoServidor.ReportProgress(1)
-                        My.Computer.FileSystem.DeleteDirectory(CaminhodasBibliotecas.ToString & "Xampp", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently)
+                        My.Computer.FileSystem.DeleteDirectory(CaminhodasBibliotecas & "Xampp", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently)
 
                         BackgroundWorkerInstalandoServidor.ReportProgress(2)
-                        myWebClient.DownloadFile(CaminhoFTP & "/Xampp.zip", CaminhodasBibliotecas.ToString & "Xampp.zip")
+                        myWebClient.DownloadFile(CaminhoFTP & "/Xampp.zip", CaminhodasBibliotecas & "Xampp.zip")
                     End If
                 Else
                     BackgroundWorkerInstalandoServidor.ReportProgress(3)
                     Invoke(Sub() lblinformacoes.Text = "Baixando XAMPP...")
-                    myWebClient.DownloadFile(CaminhoFTP & "/Xampp.zip", CaminhodasBibliotecas.ToString & "Xampp.zip")
+                    myWebClient.DownloadFile(CaminhoFTP & "/Xampp.zip", CaminhodasBibliotecas & "Xampp.zip")
                 End If
 
                 'Realizando o download
-                If File.Exists(CaminhodasBibliotecas.ToString & "Xampp.zip") = False Then
+                If File.Exists(CaminhodasBibliotecas & "Xampp.zip") = False Then
                     MessageBox.Show("O Arquivo ZIP não está no local, verifique se ele foi baixado corretamente.", "Não Existe ZIP", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Return False
                 Else
                     'Extraindo os arquivos do XAMPP
                     If Directory.Exists(CaminhodasBibliotecas & "Xampp") = False Then
                         BackgroundWorkerInstalandoServidor.ReportProgress(4)
-                        ZipFile.ExtractToDirectory(CaminhodasBibliotecas.ToString & "Xampp.zip", CaminhodasBibliotecas)
+                        ZipFile.ExtractToDirectory(CaminhodasBibliotecas & "Xampp.zip", CaminhodasBibliotecas)
                     End If
 
                     'Executando o instalador do XAMPP
                     BackgroundWorkerInstalandoServidor.ReportProgress(5)
                     MsgBox("ATENÇÃO!!!" & vbCrLf & vbCrLf & "É de suma importancia que o XAMPP seja instalado no diretorio padrão (C:\xampp). Caso contrario, a instalação do Mysql terá que ser Manual.", MsgBoxStyle.Exclamation, NomeMensagens)
                     If File.Exists("C:\xampp\xampp-control.exe") = False Then
-                        If InstalarOXampp(CaminhoLocal.ToString & "Xampp\Xampp\xamppx64installer.exe") = False Then
+                        If InstalarOXampp(CaminhoLocal & "Xampp\Xampp\xamppx64installer.exe") = False Then
                             MsgBox("Desculpe, mais não foi possivel instalar o Banco de Dados neste computador.", MsgBoxStyle.Exclamation, Nothing)
                             Return False
                         Else
@@ -203,11 +202,8 @@ Public Class FormInstalacaoAutomatica
     End Function
 
     Public Function InstalarOXampp(CaminhoEXEdoXampp As String) As Boolean
-        ' Caminho do arquivo executável do instalador
-        Dim caminhoInstalador As String = CaminhoEXEdoXampp
-
         ' Configurações para iniciar o processo de instalação
-        Dim startInfo As New ProcessStartInfo(caminhoInstalador)
+        Dim startInfo As New ProcessStartInfo(CaminhoEXEdoXampp)
         startInfo.UseShellExecute = False
         startInfo.RedirectStandardOutput = True
         startInfo.RedirectStandardError = True
@@ -242,11 +238,8 @@ Public Class FormInstalacaoAutomatica
             Return False
         End If
 
-        ' Caminho completo para o arquivo do XAMPP Control Panel
-        Dim xamppControlPath As String = xamppPath
-
         ' Verifica se o caminho do XAMPP Control Panel existe
-        If Not File.Exists(xamppControlPath) Then
+        If Not File.Exists(xamppPath) Then
             MsgBox("Desculpe, mas o Xampp Control não está instalado na pasta padrão (C:\xampp\xampp-control.exe). Inicie o MySQL manualmente.", MsgBoxStyle.Exclamation, "NomeMensagens")
             Return False
         Else
@@ -273,9 +266,6 @@ Public Class FormInstalacaoAutomatica
 
                 ' Criando um StreamWriter para enviar comandos ao prompt de comando
                 Dim writer As StreamWriter = processo.StandardInput
-
-                ' Criando um StreamReader para ler a saída do prompt de comando
-                Dim reader As StreamReader = processo.StandardOutput
 
                 ' Enviando os comandos ao prompt de comando
                 writer.WriteLine(comando1)
@@ -2308,38 +2298,38 @@ COMMIT;
             'Cliente que realiza o Download
             Dim myWebClient As New WebClient
             myWebClient.Credentials = New NetworkCredential(UsuarioFTP, SenhaFTP)
-            myWebClient.DownloadFile(CaminhoFTP & "/CalmeDex.zip", CaminhoLocal.ToString & "CalmeDex.zip")
+            myWebClient.DownloadFile(CaminhoFTP & "/CalmeDex.zip", CaminhoLocal & "CalmeDex.zip")
 
             Try
                 'Realizando o download
-                If File.Exists(CaminhoLocal.ToString & "CalmeDex.zip") = False Then
+                If File.Exists(CaminhoLocal & "CalmeDex.zip") = False Then
                     MessageBox.Show("Arquivo ZIP não existe no local", "Não Existe ZIP", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Else
                     'Extraindo o arquivo e executando
 
                     'Se não existir ele extrai primeiro
                     If File.Exists(CaminhodoMeusDocumentos & "CalmeDex\InstaladorCalmeDex.exe") = False Then
-                        ZipFile.ExtractToDirectory(CaminhoLocal.ToString & "CalmeDex.zip", CaminhodoMeusDocumentos)
+                        ZipFile.ExtractToDirectory(CaminhoLocal & "CalmeDex.zip", CaminhodoMeusDocumentos)
                     Else
-                        If My.Computer.FileSystem.DirectoryExists(CaminhoLocal.ToString & "CalmeDex") = True Then
-                            My.Computer.FileSystem.DeleteDirectory(CaminhoLocal.ToString & "CalmeDex", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently)
+                        If My.Computer.FileSystem.DirectoryExists(CaminhoLocal & "CalmeDex") = True Then
+                            My.Computer.FileSystem.DeleteDirectory(CaminhoLocal & "CalmeDex", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently)
                         End If
-                        ZipFile.ExtractToDirectory(CaminhoLocal.ToString & "CalmeDex.zip", CaminhoLocal)
+                        ZipFile.ExtractToDirectory(CaminhoLocal & "CalmeDex.zip", CaminhoLocal)
                         Dim CaminhoExtraido As String = CaminhoLocal & "CalmeDex\CalmeDex"
                         Dim files As String() = Directory.GetFiles(CaminhoExtraido)
                         For Each archive As String In files
                             If Path.GetFileName(archive).Contains("ACBr") = False And Path.GetFileName(archive).Contains("dllsat") = False Then
-                                My.Computer.FileSystem.CopyFile(archive.ToString, CaminhodoMeusDocumentos & "CalmeDex\CalmeDex\" & Path.GetFileName(archive), True)
+                                My.Computer.FileSystem.CopyFile(archive, CaminhodoMeusDocumentos & "CalmeDex\CalmeDex\" & Path.GetFileName(archive), True)
                             End If
                         Next
                         'Copiando Todas as Pastas
                         Dim folders As String() = Directory.GetDirectories(CaminhoExtraido)
                         For Each folder As String In folders
-                            My.Computer.FileSystem.CopyDirectory(folder.ToString, CaminhodoMeusDocumentos & "CalmeDex\CalmeDex\" & Path.GetFileName(folder), True)
+                            My.Computer.FileSystem.CopyDirectory(folder, CaminhodoMeusDocumentos & "CalmeDex\CalmeDex\" & Path.GetFileName(folder), True)
                         Next
                     End If
                     'Deletando o Zip do PDV
-                    My.Computer.FileSystem.DeleteFile(CaminhoLocal.ToString & "CalmeDex.zip", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently)
+                    My.Computer.FileSystem.DeleteFile(CaminhoLocal & "CalmeDex.zip", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently)
 
                     'criando atalho na área de trabalho:
                     CriarAtalho(CaminhodoMeusDocumentos & "CalmeDex\CalmeDex\AlvaTo - Gestao Comercial.exe")

@@ -19,7 +19,7 @@ Public Class FormInstalacaoManual
 
         'Local onde irá descompactar o programa
         CaminhoLocal = My.Computer.FileSystem.SpecialDirectories.Temp
-        Dim Criando As System.IO.DirectoryInfo = System.IO.Directory.CreateDirectory(CaminhoLocal)
+        Directory.CreateDirectory(CaminhoLocal)
         CaminhoLocal &= "\"
 
         'Caminho do arquivo no FTP
@@ -50,19 +50,19 @@ Public Class FormInstalacaoManual
             If MsgBox("O Arquivo XAMPP já consta no computador, deseja baixa-lo novamente?", MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, "AlvaTo - Servidor") = MsgBoxResult.Yes Then
 
                 Me.BackgroundWorkerBaixarXampp.ReportProgress(1)
-                My.Computer.FileSystem.DeleteDirectory(ArquivosTemporarios.ToString & "Xampp", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+                My.Computer.FileSystem.DeleteDirectory(ArquivosTemporarios & "Xampp", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                 Me.BackgroundWorkerBaixarXampp.ReportProgress(2)
-                Baixar.DownloadFile(CaminhoFTP & "/Xampp.zip", ArquivosTemporarios.ToString & "Xampp.zip")
+                Baixar.DownloadFile(CaminhoFTP & "/Xampp.zip", ArquivosTemporarios & "Xampp.zip")
             End If
         Else
 
             Me.BackgroundWorkerBaixarXampp.ReportProgress(3)
             Invoke(Sub() lblinformacoes.Text = "Baixando XAMPP...")
-            Baixar.DownloadFile(CaminhoFTP & "/Xampp.zip", ArquivosTemporarios.ToString & "Xampp.zip")
+            Baixar.DownloadFile(CaminhoFTP & "/Xampp.zip", ArquivosTemporarios & "Xampp.zip")
 
         End If
 
-        If Not File.Exists(ArquivosTemporarios.ToString & "Xampp.zip") Then
+        If Not File.Exists(ArquivosTemporarios & "Xampp.zip") Then
 
             MessageBox.Show("O Arquivo ZIP não está no local, verifique se ele foi baixado corretamente.", "Não Existe ZIP", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Else
@@ -71,7 +71,7 @@ Public Class FormInstalacaoManual
             If Not Directory.Exists(ArquivosTemporarios & "Xampp") Then
 
                 Me.BackgroundWorkerBaixarXampp.ReportProgress(4)
-                System.IO.Compression.ZipFile.ExtractToDirectory(ArquivosTemporarios.ToString & "Xampp.zip", ArquivosTemporarios)
+                System.IO.Compression.ZipFile.ExtractToDirectory(ArquivosTemporarios & "Xampp.zip", ArquivosTemporarios)
             End If
             MsgBox("Xampp baixado com sucesso.", vbInformation, FormInstalacaoAutomatica.NomeMensagens)
         End If
@@ -330,7 +330,7 @@ Public Class FormInstalacaoManual
     'Preenchendo Cadastro do Usuário Master
     Private Sub btnPreencherPadroes_Click(sender As Object, e As EventArgs) Handles btnPreencherPadroes.Click
 
-        MsgBox(FormInstalacaoAutomatica.ConectaBancoLocal.ToString)
+        MsgBox(FormInstalacaoAutomatica.ConectaBancoLocal)
 
         FormDadosdaInstalação.nometxt.Clear()
         FormDadosdaInstalação.cnpjtxt.Clear()
@@ -479,7 +479,7 @@ Public Class FormInstalacaoManual
 
         'Local onde irá descompactar o programa
         CaminhoLocal = My.Computer.FileSystem.SpecialDirectories.Temp
-        Dim Criando As System.IO.DirectoryInfo = System.IO.Directory.CreateDirectory(CaminhoLocal)
+        Directory.CreateDirectory(CaminhoLocal)
         CaminhoLocal &= "\"
 
         'Caminho do arquivo no FTP
@@ -548,7 +548,7 @@ Public Class FormInstalacaoManual
                 End Using
 
                 'Apaga o Arquivo SQL
-                IO.File.Delete(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "evrivan.sql"))
+                File.Delete(sqlFilePath)
                 MsgBox("Banco de dados instalado com sucesso.")
             Catch ex As Exception
                 MsgBox("Desculpe, mas ocorreu um erro ao efetuar a importação." & vbCrLf & vbCrLf & ex.ToString, MsgBoxStyle.Exclamation, "AlvaTo - Instalação do Servidor")
