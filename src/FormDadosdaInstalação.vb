@@ -70,19 +70,19 @@ Public Class FormDadosdaInstalação
         chavetxt.Mask = "AAAA-AAAA"
         Dim str As String
         str = "Server=db.example; Port=3306; Database=DATABASE_NAME; User id=DATABASE_USER; Pwd=DATABASE_PASSWORD;"
-        Dim select1 As String
-        select1 = "SELECT * FROM tabclientes WHERE cnpj=@cnpj AND chave=@chave;"
+        Dim sql As String
+        sql = "SELECT * FROM tabclientes WHERE cnpj=@cnpj AND chave=@chave;"
         Try
             Using MysqlConn As New MySqlConnection(str)
                 MysqlConn.Open()
                 Dim dt As New DataTable
-                Using SQLComando As New MySqlDataAdapter(select1, MysqlConn)
+                Using SQLComando As New MySqlDataAdapter(sql, MysqlConn)
                     SQLComando.SelectCommand.Parameters.AddWithValue("@cnpj", cnpjtxt.Text)
                     SQLComando.SelectCommand.Parameters.AddWithValue("@chave", chave)
                     SQLComando.Fill(dt)
                 End Using
 
-                Dim update2 = "nome=@nome,  
+                Dim camposCliente = "nome=@nome,  
                                         nomesistema='AlvaTo - Gestão Comercial', 
                                         mensal=@mensal, ultimopag=NOW(), travarsistema=0, 
                                         sistemainstalado='0', fimteste=DATE_ADD(NOW(), INTERVAL 30 DAY), telefone=@telefone, whatsapp=@whatsapp, 
@@ -93,24 +93,24 @@ Public Class FormDadosdaInstalação
 
                 Select Case dt.Rows.Count
                     Case 0
-                        select1 = "INSERT INTO tabclientes SET razaosocial=@razaosocial, cnpj=@cnpj, chave=@chave, diavencimento=@diavencimento, 
-                                versao=(SELECT tab2.versao FROM tabclientes AS tab2 WHERE tab2.nomesistema='AlvaTo - Gestão Comercial' LIMIT 1), " & update2 & ", status=1;"
-                        Dim MysqlComand1 As New MySqlCommand(select1, MysqlConn)
-                        MysqlComand1.Parameters.AddWithValue("@razaosocial", nometxt.Text)
-                        MysqlComand1.Parameters.AddWithValue("@cnpj", cnpjtxt.Text)
-                        MysqlComand1.Parameters.AddWithValue("@chave", chave)
-                        MysqlComand1.Parameters.AddWithValue("@diavencimento", diavenctxt.Text)
-                        AdicionarParametros(MysqlComand1)
-                        MysqlComand1.ExecuteNonQuery()
+                        sql = "INSERT INTO tabclientes SET razaosocial=@razaosocial, cnpj=@cnpj, chave=@chave, diavencimento=@diavencimento, 
+                                versao=(SELECT tab2.versao FROM tabclientes AS tab2 WHERE tab2.nomesistema='AlvaTo - Gestão Comercial' LIMIT 1), " & camposCliente & ", status=1;"
+                        Dim MysqlComand As New MySqlCommand(sql, MysqlConn)
+                        MysqlComand.Parameters.AddWithValue("@razaosocial", nometxt.Text)
+                        MysqlComand.Parameters.AddWithValue("@cnpj", cnpjtxt.Text)
+                        MysqlComand.Parameters.AddWithValue("@chave", chave)
+                        MysqlComand.Parameters.AddWithValue("@diavencimento", diavenctxt.Text)
+                        AdicionarParametros(MysqlComand)
+                        MysqlComand.ExecuteNonQuery()
 
 
-                        select1 = "SELECT * FROM tabclientes WHERE cnpj=@cnpj AND chave=@chave;"
+                        sql = "SELECT * FROM tabclientes WHERE cnpj=@cnpj AND chave=@chave;"
                         Dim dtv As New DataTable
 
-                        Using SQLComando2 As New MySqlDataAdapter(select1, MysqlConn)
-                            SQLComando2.SelectCommand.Parameters.AddWithValue("@cnpj", cnpjtxt.Text)
-                            SQLComando2.SelectCommand.Parameters.AddWithValue("@chave", chave)
-                            SQLComando2.Fill(dtv)
+                        Using SQLComando As New MySqlDataAdapter(sql, MysqlConn)
+                            SQLComando.SelectCommand.Parameters.AddWithValue("@cnpj", cnpjtxt.Text)
+                            SQLComando.SelectCommand.Parameters.AddWithValue("@chave", chave)
+                            SQLComando.Fill(dtv)
                         End Using
 
                         Select Case dtv.Rows.Count
@@ -127,9 +127,9 @@ Public Class FormDadosdaInstalação
                         codigotxt.Text = dt.Rows(0).Item("id_cliente").ToString
 
 
-                        select1 = "UPDATE tabclientes SET " & update2 & ", status=1 WHERE id_cliente=@id_cliente;"
+                        sql = "UPDATE tabclientes SET " & camposCliente & ", status=1 WHERE id_cliente=@id_cliente;"
 
-                        Dim MysqlComand As New MySqlCommand(select1, MysqlConn)
+                        Dim MysqlComand As New MySqlCommand(sql, MysqlConn)
                         AdicionarParametros(MysqlComand)
                         MysqlComand.Parameters.AddWithValue("@id_cliente", codigotxt.Text)
                         MysqlComand.ExecuteNonQuery()

@@ -246,11 +246,11 @@ Public Class FormInstalacaoAutomatica
 
             Try
                 ' Comandos para instalar e iniciar o serviço do MySQL:
-                Dim comando1 As String = "cd C:\xampp\mysql"
-                Dim comando2 As String = "s"
-                Dim comando3 As String = "copy ""%cd%\bin\my.ini"" %windir%\my.ini"
-                Dim comando4 As String = "bin\mysqld.exe --install mysql --defaults-file=""%cd%\bin\my.ini"""
-                Dim comando5 As String = "net start mysql"
+                Dim entrarNaPastaDoMysql As String = "cd C:\xampp\mysql"
+                Dim confirmarCopia As String = "s"
+                Dim copiarMyIni As String = "copy ""%cd%\bin\my.ini"" %windir%\my.ini"
+                Dim instalarServico As String = "bin\mysqld.exe --install mysql --defaults-file=""%cd%\bin\my.ini"""
+                Dim iniciarServico As String = "net start mysql"
 
                 ' Configurando o processo do prompt de comando
                 Dim infoProcesso As New ProcessStartInfo("cmd.exe")
@@ -268,11 +268,11 @@ Public Class FormInstalacaoAutomatica
                 Dim writer As StreamWriter = processo.StandardInput
 
                 ' Enviando os comandos ao prompt de comando
-                writer.WriteLine(comando1)
-                writer.WriteLine(comando3)
-                writer.WriteLine(comando2)
-                writer.WriteLine(comando4)
-                writer.WriteLine(comando5)
+                writer.WriteLine(entrarNaPastaDoMysql)
+                writer.WriteLine(copiarMyIni)
+                writer.WriteLine(confirmarCopia)
+                writer.WriteLine(instalarServico)
+                writer.WriteLine(iniciarServico)
 
                 writer.Close()
                 ' Lendo a saída do prompt de comando até o final do processo

@@ -532,11 +532,11 @@ Public Class FormInstalacaoManual
             conn.Open()
 
             ' Configura as variáveis global para importar o arquivo SQL
-            Dim alterTask3 As String = "set global net_buffer_length=1000000; 
+            Dim aumentarLimites As String = "set global net_buffer_length=1000000; 
                                            set global max_allowed_packet=1000000000;"
 
-            Using cmdAlt1 As New MySqlCommand(alterTask3, conn)
-                cmdAlt1.ExecuteNonQuery()
+            Using cmdAumentarLimites As New MySqlCommand(aumentarLimites, conn)
+                cmdAumentarLimites.ExecuteNonQuery()
             End Using
 
             Try
@@ -554,11 +554,11 @@ Public Class FormInstalacaoManual
                 MsgBox("Desculpe, mas ocorreu um erro ao efetuar a importação." & vbCrLf & vbCrLf & ex.ToString, MsgBoxStyle.Exclamation, "AlvaTo - Instalação do Servidor")
             Finally
                 ' Reseta as variáveis global
-                Dim alterTask4 As String = "SET GLOBAL net_buffer_length = 16384;                                                   
+                Dim restaurarLimites As String = "SET GLOBAL net_buffer_length = 16384;                                                   
                                                SET GLOBAL max_allowed_packet = 4194304;"
 
-                Using cmdAlt2 As New MySqlCommand(alterTask4, conn)
-                    cmdAlt2.ExecuteNonQuery()
+                Using cmdRestaurarLimites As New MySqlCommand(restaurarLimites, conn)
+                    cmdRestaurarLimites.ExecuteNonQuery()
                 End Using
 
                 conn.Close()
